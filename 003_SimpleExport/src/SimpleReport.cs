@@ -107,11 +107,9 @@ namespace Simple.Export
         /// <param name="iDelimiter">Field delimiter</param>
         public SimpleReport(string iIndexPath, string iReportPath, string iDelimiter)
         {
-            // IndexPath is assigned first, so the file is parsed with the default "," delimiter
-            // and not iDelimiter.
+            Delimiter = iDelimiter;
             IndexPath = iIndexPath;
             ReportPath = iReportPath;
-            Delimiter = iDelimiter;
         }
 
         /// <summary>
@@ -160,14 +158,13 @@ namespace Simple.Export
                 List<string> lines = new List<string>(File.ReadAllLines(IndexPath));
                 foreach (string line in lines.Where(s => !string.IsNullOrEmpty(s)))
                 {
-                    string sLine = line;
+                    string sLine = line.Trim();
                     #region ' Cleanout starting and trailing "
                     // Only the outer quotes are stripped, since the inner ones are consumed by the
-                    // quoted delimiter. The checks use the trimmed line, but removal uses the
-                    // untrimmed one.
+                    // quoted delimiter.
                     if (line.Trim().StartsWith("\""))
                     {
-                        sLine = line.Remove(0, 1);
+                        sLine = sLine.Remove(0, 1);
                     }
                     // The length guard covers a line that was a single quote, which is empty after
                     // the first removal.
