@@ -94,6 +94,7 @@ Public Class frmFields
                     Next
                 End If
                 .Name = "myComboBox" & i.ToString
+                AddHandler .SelectedIndexChanged, AddressOf CopyComboBox
                 .Visible = True
                 .Width = 200
                 .Location = New System.Drawing.Point(0, i * 25)

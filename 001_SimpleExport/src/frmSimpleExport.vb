@@ -305,10 +305,11 @@ Public Class frmSimpleExport
 #Region " Timer "
 
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        ' A tick is skipped while a job is running. Otherwise each tick uses a new instance, and
-        ' no form values are copied into it here.
+        ' A tick is skipped while a job is running. Otherwise each tick uses a new instance
+        ' filled from the form.
         If JobIsRunning Then Exit Sub
         Dim SEx As New Simple.Export.SimpleExport
+        GetFormValues(SEx)
         SEx.RunJob()
     End Sub
 
@@ -1145,7 +1146,7 @@ Public Class frmSimpleExport
         End Using
     End Sub
 
-    Private Sub cmdVariableAdd_Click(sender As Object, e As System.EventArgs) Handles cmdVariableAdd.Click
+    Friend Sub cmdVariableAdd_Click(sender As Object, e As System.EventArgs) Handles cmdVariableAdd.Click
 
         'Set Columns
         If DataGridView1.Rows.Count = 0 Then
@@ -1217,7 +1218,7 @@ Public Class frmSimpleExport
     ''' Copies the whole form state into a run: all option checkboxes, variables, field names and
     ''' types, and trimmed paths.
     ''' </summary>
-    Private Sub GetFormValues(se As Simple.Export.SimpleExport)
+    Friend Sub GetFormValues(se As Simple.Export.SimpleExport)
         With se
 
             .EnableErrorMessageBox = True
@@ -1244,6 +1245,7 @@ Public Class frmSimpleExport
             .mSourceFilesLeave = mSourceFilesLeave.Checked
             .mSourceFilesMove = mSourceFilesMove.Checked
             .mSourceFilesToBase64 = mSourceFilesToBase64.Checked
+            .mForceXmlClosingTag = mForceXmlClosingTag.Checked
 
             'Running as Service
             .RunningAsService = RunningAsService
