@@ -11,8 +11,6 @@ Namespace My.Resources
 
         Private resourceMan As Global.System.Resources.ResourceManager
 
-        Private resourceCulture As Global.System.Globalization.CultureInfo
-
         Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
@@ -24,145 +22,145 @@ Namespace My.Resources
 
         Friend ReadOnly Property book() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("book", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("book"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property cog() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("cog", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("cog"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property control_play() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("control_play", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("control_play"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property control_repeat() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("control_repeat", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("control_repeat"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property control_stop() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("control_stop", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("control_stop"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property cross() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("cross", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("cross"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property disk() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("disk", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("disk"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property door_in() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("door_in", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("door_in"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property drawer() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("drawer", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("drawer"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property help() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("help", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("help"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property house() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("house", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("house"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property inbox() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("inbox", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("inbox"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property key() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("key", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("key"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property link() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("link", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("link"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property link_break() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("link_break", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("link_break"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property page() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("page", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("page"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property page_white_camera() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("page_white_camera", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("page_white_camera"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property page_white_code() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("page_white_code", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("page_white_code"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property page_white_go() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("page_white_go", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("page_white_go"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property page_white_text() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("page_white_text", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("page_white_text"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property plugin() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("plugin", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("plugin"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property textfield_rename() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("textfield_rename", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("textfield_rename"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property traffic() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("traffic", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("traffic"), System.Drawing.Bitmap)
             End Get
         End Property
 
         Friend ReadOnly Property wand() As System.Drawing.Bitmap
             Get
-                Return CType(ResourceManager.GetObject("wand", resourceCulture), System.Drawing.Bitmap)
+                Return CType(ResourceManager.GetObject("wand"), System.Drawing.Bitmap)
             End Get
         End Property
     End Module
