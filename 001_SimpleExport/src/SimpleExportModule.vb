@@ -117,6 +117,8 @@ Module SimpleExportModule
                     SetVariableValue(row, dr("Value").ToString)
                     row.Cells("Type").Value = dr("Type").ToString
                 Next
+                ' A new row's cell may be open in the editor (EditOnEnter): show it the value set underneath.
+                .DataGridView1.RefreshEdit()
             End If
         End With
 

@@ -75,17 +75,22 @@ Public Class ProgramTests
             AddVariable("Batch", "B7")
             Assert.True(JobFileSave(strJob, "Datagroup"))
 
+            .Show()
+            .tabsNamesTypes.SelectedTab = .tabVariables
+            Application.DoEvents()
             SettingsLoadDefault()
             FieldsClear()
             Assert.True(JobFileRead(strJob, False))
+            .DataGridView1.EndEdit()
+            Dim SEX As New Simple.Export.SimpleExport
+            .GetFormValues(SEX)
 
             Assert.Equal({"/in/a.idx", "/out", "/img/", "/x/a.xslt", "Tab"}, {.txtIndexFile.Text, .txtOutputFile.Text, .txtImageFolder.Text, .txtXsltFile.Text, .cboDelimiter.Text})
             Assert.Equal({True, True, True, False, False}, {.mSkipHeaderRow.Checked, .mForceXmlClosingTag.Checked, .mSourceFilesLeave.Checked, .mSourceFilesCopy.Checked, .mBackupSourceFile.Checked})
             Assert.False(.mDuplicates.Enabled)
             Assert.Equal("Doc|Image", GetFieldNamesOrTypes(0))
             Assert.Equal("TEXT|IMAGEPATH", GetFieldNamesOrTypes(1))
-            Assert.Equal("Batch", .DataGridView1.Rows(0).Cells("Name").Value)
-            Assert.Equal("B7", .DataGridView1.Rows(0).Cells("Value").Value)
+            Assert.Equal({"Batch", "B7"}, {SEX.TableVariables.Rows(0)("Name"), SEX.TableVariables.Rows(0)("Value")})
             Assert.Equal("Datagroup", .statusType.Text)
             Assert.Equal(strJob, .statusFile.Text)
         End With
