@@ -382,7 +382,8 @@ Public Class frmSimpleExport
             If e.Button = Windows.Forms.MouseButtons.Right Then
 
                 ' A new one-item menu is built on each right-click and replaces the grid's
-                ' ContextMenuStrip, and its only item is wired to Edit.
+                ' ContextMenuStrip, which is disposed, and its only item is wired to Edit.
+                If DataGridView1.ContextMenuStrip IsNot Nothing Then DataGridView1.ContextMenuStrip.Dispose()
                 Dim cmsEdit As New ContextMenuStrip
                 With cmsEdit
                     .Items.Add(New ToolStripMenuItem("Edit"))
@@ -824,6 +825,7 @@ Public Class frmSimpleExport
             Exit Sub
         Finally
             Me.Cursor = Cursors.Default
+            service.Dispose()
         End Try
     End Sub
 
@@ -859,6 +861,7 @@ Public Class frmSimpleExport
             Exit Sub
         Finally
             Me.Cursor = Cursors.Default
+            service.Dispose()
         End Try
     End Sub
 
@@ -879,7 +882,7 @@ Public Class frmSimpleExport
             service.Stop()
             service.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped, ts)
             Dim FinishTicks As Integer = Environment.TickCount
-            ts = TimeSpan.FromMilliseconds(serviceTimeOutMilliSec - (currentTicks - FinishTicks))
+            ts = TimeSpan.FromMilliseconds(serviceTimeOutMilliSec - (FinishTicks - currentTicks))
             service.Start()
             service.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running, ts)
 
@@ -895,6 +898,7 @@ Public Class frmSimpleExport
             Exit Sub
         Finally
             Me.Cursor = Cursors.Default
+            service.Dispose()
         End Try
     End Sub
 
@@ -967,8 +971,10 @@ Public Class frmSimpleExport
 
     Private Sub mSeparateOutput_Click(sender As Object, e As System.EventArgs) Handles mSeparateOutput.Click
         ' CheckOnClick has already flipped Checked, so this sees the new state. Turning Separate
-        ' Output on drops Base64 back to Copy, and turning it off clears Append Automatically.
+        ' Output on clears Append Automatically and drops Base64 back to Copy, and turning it off
+        ' clears Append Automatically too.
         If mSeparateOutput.Checked Then
+            Me.mAppendAutomatically.Checked = False
             If Me.mSourceFilesToBase64.Checked Then
                 Me.mSourceFilesCopy.Checked = True
                 Me.mSourceFilesToBase64.Checked = False
