@@ -309,9 +309,8 @@ namespace Simple.Export
 
                 data = ms.ToArray();
                 ms.Flush(); ms.Close();
-                // A fixed name in the temp folder, so concurrent builds share and overwrite the
-                // same file.
-                string tmp = Path.Combine(Path.GetTempPath(), "SimpleReport.xml");
+                // A new file in the temp folder for each build, so concurrent builds do not share it.
+                string tmp = Path.GetTempFileName();
 
                 File.WriteAllBytes(tmp, data);
                 #endregion
@@ -332,10 +331,12 @@ namespace Simple.Export
                 }
                 // Uses the template's own output settings, so method and encoding come from the
                 // XSLT.
-                XmlWriter xmlWriter = XmlWriter.Create(currentReportPath, xslt.OutputSettings);
-                xslt.Transform(xPathDoc, null, xmlWriter);
-                xmlWriter.Flush();
-                xmlWriter.Close();
+                using (XmlWriter xmlWriter = XmlWriter.Create(currentReportPath, xslt.OutputSettings))
+                {
+                    xslt.Transform(xPathDoc, null, xmlWriter);
+                    xmlWriter.Flush();
+                    xmlWriter.Close();
+                }
                 #endregion
 
                 #region ' Clean up
