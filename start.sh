@@ -4,9 +4,9 @@
 set -e
 cd "$(dirname "$0")"
 dotnet build SimpleExport.slnx
-cp stubs/SSCProtector/bin/Debug/net48/SSCProtector.StandIn.dll 001_SimpleExport/src/bin/Debug/net48/
+cp stubs/SSCProtector/bin/Debug/net48/SSCProtector.StandIn.dll SimpleExport/src/bin/Debug/net48/
 export MONO_IOMAP=all
 if [ -z "$DISPLAY" ]; then
-  exec xvfb-run -a mono 001_SimpleExport/src/bin/Debug/net48/SimpleExport.exe "$@"
+  exec xvfb-run -a mono SimpleExport/src/bin/Debug/net48/SimpleExport.exe "$@"
 fi
-exec mono 001_SimpleExport/src/bin/Debug/net48/SimpleExport.exe "$@"
+exec mono SimpleExport/src/bin/Debug/net48/SimpleExport.exe "$@"

@@ -18,11 +18,11 @@ namespace Simple.Export.Tests
         private static string FindTemplate()
         {
             string dir = Path.GetDirectoryName(new Uri(typeof(SimpleExportTests).Assembly.CodeBase).LocalPath);
-            while (!File.Exists(Path.Combine(dir, "001_SimpleExport", "Templates", "SimpleXml.xslt")))
+            while (!File.Exists(Path.Combine(dir, "SimpleExport", "Templates", "SimpleXml.xslt")))
             {
                 dir = Path.GetDirectoryName(dir);
             }
-            return Path.Combine(dir, "001_SimpleExport", "Templates", "SimpleXml.xslt");
+            return Path.Combine(dir, "SimpleExport", "Templates", "SimpleXml.xslt");
         }
 
         private static string NewFolder()
