@@ -66,7 +66,7 @@ Public Class frmFields
                     ' An index of 0 (TEXT) keeps the sample value as the name; any other
                     ' suggestion uses the type name instead.
                     If shtFieldTypeID <> 0 Then
-                        .Text = arrFieldTypes(shtFieldTypeID).ToString
+                        .Text = arrFieldTypes(shtFieldTypeID)
                     Else
                         .Text = strFName
                     End If
@@ -106,28 +106,28 @@ Public Class frmFields
         pnlNames.AutoScroll = True : AddHandler pnlNames.Scroll, AddressOf pnlNames_Scroll
         pnlTypes.AutoScroll = True : AddHandler pnlTypes.Scroll, AddressOf pnlTypes_Scroll
         statusIndexFile.Text = frmSimpleExport.txtIndexFile.Text.Trim
-        Dim kArray As New ArrayList()
+        Dim arrImagePathCombos As New ArrayList()
         Dim ctrl As ComboBox
         For Each ctrl In pnlTypes.Controls
             If ctrl.Text = "IMAGEPATH" Then 'Iterates all controls.
-                kArray.Add(ctrl.Name)
+                arrImagePathCombos.Add(ctrl.Name)
             End If
         Next ctrl
         ' When the only two IMAGEPATH columns are adjacent and the column after the second is
         ' PAGECOUNT, the second is set to SKIP in both type and name. Any failed lookup, such as
         ' no following column, is caught and nothing changes.
-        If kArray.Count = 2 Then
+        If arrImagePathCombos.Count = 2 Then
             Dim i1, i2 As Integer
             i1 = 0 : i2 = 0
             Try
                 ' Column numbers come from the control names set above.
-                i1 = Convert.ToInt16(ExtractNumbers(kArray.Item(1).ToString))
-                i2 = Convert.ToInt16(ExtractNumbers(kArray.Item(0).ToString))
+                i1 = Convert.ToInt16(ExtractNumbers(arrImagePathCombos.Item(1).ToString))
+                i2 = Convert.ToInt16(ExtractNumbers(arrImagePathCombos.Item(0).ToString))
                 If i1 - i2 - 1 = 0 Then
-                    If pnlTypes.Controls.Item(kArray.Item(1).ToString.Replace(i2.ToString, (i2 + 1).ToString)) IsNot Nothing Then
-                        If pnlTypes.Controls.Item(kArray.Item(1).ToString.Replace(i1.ToString, (i1 + 1).ToString)).Text = "PAGECOUNT" Then
-                            pnlTypes.Controls.Item(kArray.Item(1).ToString).Text = "SKIP"
-                            pnlNames.Controls.Item(kArray.Item(1).ToString.Replace("myComboBox", "myTextBox")).Text = "SKIP"
+                    If pnlTypes.Controls.Item(arrImagePathCombos.Item(1).ToString.Replace(i2.ToString, (i2 + 1).ToString)) IsNot Nothing Then
+                        If pnlTypes.Controls.Item(arrImagePathCombos.Item(1).ToString.Replace(i1.ToString, (i1 + 1).ToString)).Text = "PAGECOUNT" Then
+                            pnlTypes.Controls.Item(arrImagePathCombos.Item(1).ToString).Text = "SKIP"
+                            pnlNames.Controls.Item(arrImagePathCombos.Item(1).ToString.Replace("myComboBox", "myTextBox")).Text = "SKIP"
                         End If
                     End If
                 End If
@@ -152,21 +152,21 @@ Public Class frmFields
         End If
     End Sub
     Private Sub pnlColumns_Scroll()
-        Dim mySIA As Integer = pnlColumns.VerticalScroll.Value
-        pnlNames.VerticalScroll.Value = mySIA
-        pnlTypes.VerticalScroll.Value = mySIA
+        Dim myScrollValue As Integer = pnlColumns.VerticalScroll.Value
+        pnlNames.VerticalScroll.Value = myScrollValue
+        pnlTypes.VerticalScroll.Value = myScrollValue
     End Sub
 
     Private Sub pnlNames_Scroll()
-        Dim mySIA As Integer = pnlNames.VerticalScroll.Value
-        pnlTypes.VerticalScroll.Value = mySIA
-        pnlColumns.VerticalScroll.Value = mySIA
+        Dim myScrollValue As Integer = pnlNames.VerticalScroll.Value
+        pnlTypes.VerticalScroll.Value = myScrollValue
+        pnlColumns.VerticalScroll.Value = myScrollValue
     End Sub
 
     Private Sub pnlTypes_Scroll()
-        Dim mySIA As Int16 = pnlTypes.VerticalScroll.Value
-        pnlNames.VerticalScroll.Value = mySIA
-        pnlColumns.VerticalScroll.Value = mySIA
+        Dim myScrollValue As Int16 = pnlTypes.VerticalScroll.Value
+        pnlNames.VerticalScroll.Value = myScrollValue
+        pnlColumns.VerticalScroll.Value = myScrollValue
     End Sub
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click

@@ -148,7 +148,7 @@ Public Class frmSimpleExport
                     End Select
 
                     'Service
-                    If myArguments(idx).ToString.ToLower = "service" Or myArguments(idx).ToString.ToLower = "/service" Then
+                    If myArguments(idx).ToLower = "service" Or myArguments(idx).ToLower = "/service" Then
                         ' Service
                         If IsFreeware Then
                             Application.Exit()
@@ -175,7 +175,7 @@ Public Class frmSimpleExport
             ' the checks, but the original casing is kept.
             If myArguments.Count = 1 Then
                 If JobFile = "" Then
-                    If Path.GetExtension(Path.GetExtension(myArguments(0).ToLower)) = ".sej" Then
+                    If Path.GetExtension(myArguments(0).ToLower) = ".sej" Then
                         If File.Exists(myArguments(0).ToLower) Then
                             JobFile = myArguments(0)
                         End If
@@ -254,7 +254,6 @@ Public Class frmSimpleExport
                 ' The text is split into folder and pattern, so "C:\in\*.idx" lists "*.idx" inside
                 ' "C:\in".
                 Dim arrFiles As Array = Directory.GetFiles(Path.GetDirectoryName(ReplacePath(txtIndexFile.Text.Trim)), Path.GetFileName(ReplacePath(txtIndexFile.Text.Trim)))
-                Dim idx As Integer = 0
                 Dim intNumFiles As Integer = 0
                 If arrFiles.Length <> 0 Then
                     For Each strFile As String In arrFiles
@@ -337,10 +336,6 @@ Public Class frmSimpleExport
                 strValue = DataGridView1.CurrentRow.Cells.Item("Value").EditedFormattedValue
             End If
             Dim strType As String = DataGridView1.CurrentRow.Cells.Item("Type").FormattedValue
-
-            'Current Row
-            Dim currentRowIndex As Integer = DataGridView1.CurrentRow.Index
-            Dim strCounter As String = currentRowIndex.ToString()
 
             'Create Map
             Dim dt As New Data.DataTable
@@ -532,7 +527,7 @@ Public Class frmSimpleExport
                     .Filter = OEM & " Job Files (*.sej)|*.sej|All Files (*.*)|*.*"
                     .Title = "Save " & OEM & " Job File"
                     If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                        JobFile = .FileName.ToString.Trim
+                        JobFile = .FileName.Trim
                         SaveNewJob = False
                         statusFile.Text = JobFile
                         If JobFileSave(JobFile, statusType.Text) = False Then Exit Sub
@@ -551,15 +546,13 @@ Public Class frmSimpleExport
             Exit Sub
         End If
 
-        Dim inFile As String = statusFile.Text.Trim
-        Dim inFileType As String = statusType.Text.Trim
         Using SaveFileDialog1 As New SaveFileDialog()
             With SaveFileDialog1
                 .InitialDirectory = "c:\"
                 .Filter = OEM & " Job Files (*.sej)|*.sej|All Files (*.*)|*.*"
                 .Title = "Save " & OEM & " Job File"
                 If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                    JobFile = .FileName.ToString.Trim
+                    JobFile = .FileName.Trim
                     SaveNewJob = False
                     statusFile.Text = JobFile
                     If JobFileSave(JobFile, statusType.Text) = False Then Exit Sub
@@ -583,11 +576,10 @@ Public Class frmSimpleExport
     Private Sub mNew_Click(sender As System.Object, e As System.EventArgs) Handles mNew.Click
 
         Dim strJobFilePath As String = String.Empty
-        Dim strXSLT As String = String.Empty
 
 
-        Using SaveFileDialog1 As New OpenFileDialog()
-            With SaveFileDialog1
+        Using openFileDialog1 As New OpenFileDialog()
+            With openFileDialog1
                 .InitialDirectory = System.IO.Path.Combine(SimpleExportModule.GetSpecialFolder(SimpleExportModule.SpecialFolders.CommonAppData), "Simple Software\SimpleExport\Templates")
                 .Filter = OEM & " Template Files (*.set)|*.set|All Files (*.*)|*.*"
                 .FilterIndex = 1
@@ -618,7 +610,6 @@ Public Class frmSimpleExport
                             ' a.xslt"?>, and the Replace leaves a.xslt.
                             Dim intHrefPos As Integer = InStr(m_strLine, "href=")
                             Dim strHref As String = m_strLine.Substring(intHrefPos)
-                            Dim intXsltPos As Integer = InStr(strHref, strSearch)
                             Dim strRelativePath As String = strHref.Substring(5)
                             Dim strXsltName As String = Replace(strRelativePath, """?>", "")
                             ' The stylesheet is looked up next to the template file, and only an
@@ -940,15 +931,15 @@ Public Class frmSimpleExport
 
             Next
 
-            Using openFileDialog1 As New SaveFileDialog()
-                With openFileDialog1
+            Using SaveFileDialog1 As New SaveFileDialog()
+                With SaveFileDialog1
                     .InitialDirectory = System.IO.Path.Combine(SimpleExportModule.GetSpecialFolder(SimpleExportModule.SpecialFolders.CommonAppData), "Simple Software\SimpleExport\Templates")
                     .Filter = OEM & " Template Files (*.set)|*.set|All Files (*.*)|*.*"
                     .Title = "Save " & OEM & " Job File"
                     If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                         ' JobFile now points at the template, and on success the template is
                         ' reloaded as the current job.
-                        JobFile = .FileName.ToString.Trim
+                        JobFile = .FileName.Trim
                         If SaveAsTemplate(JobFile) = True Then
                             JobFileRead(JobFile, False)
                         Else
