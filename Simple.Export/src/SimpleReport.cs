@@ -178,7 +178,6 @@ namespace Simple.Export
                     string[] oLines = sLine.Split(sDelimiter, StringSplitOptions.None);
                     Index.Add(oLines);
                 }
-                lines = null;
             }
             catch (Exception x)
             {
@@ -262,7 +261,7 @@ namespace Simple.Export
                                 if (ShortLink)
                                 {
                                     oXmlWriter.WriteElementString("Link", sLink);
-                                    oXmlWriter.WriteElementString("Text", Path.GetFileName(item).ToString());
+                                    oXmlWriter.WriteElementString("Text", Path.GetFileName(item));
                                 }
                                 else
                                 {
@@ -277,7 +276,7 @@ namespace Simple.Export
                                 if (ShortLink)
                                 {
                                     oXmlWriter.WriteElementString("Link", sLink);
-                                    oXmlWriter.WriteElementString("Text", Path.GetFileName(item).ToString());
+                                    oXmlWriter.WriteElementString("Text", Path.GetFileName(item));
                                 }
                                 else
                                 {
@@ -305,9 +304,7 @@ namespace Simple.Export
                 oXmlWriter.Close();
 
                 #region ' Get data and store to file
-                byte[] data = new byte[ms.Length];
-
-                data = ms.ToArray();
+                byte[] data = ms.ToArray();
                 ms.Flush(); ms.Close();
                 // A new file in the temp folder for each build, so concurrent builds do not share it.
                 string tmp = Path.GetTempFileName();

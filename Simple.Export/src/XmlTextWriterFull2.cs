@@ -3,7 +3,7 @@ using System.Xml;
 namespace Simple.Export
 {
     /// <summary>
-    /// Fixes XML end element closing issue in XSLTCompiledTransform
+    /// Fixes XML end element closing issue in XslCompiledTransform
     /// </summary>
     public class XmlTextWriterFull2 : XmlWrappingWriter
     {
